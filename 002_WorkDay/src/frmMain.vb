@@ -65,7 +65,7 @@ Public Class frmMain
         Try
             dbHash = workdayDB.ExecuteScalar("SELECT password FROM 'Employees' WHERE id='" & employeeID.ToString & "'")
         Catch ex As Exception
-            cmnFunc.simpleMsg("Database Error: " & ex.Message, , Me, Microsoft.Samples.TaskDialogIcon.Information)
+            cmnFunc.simpleMsg("Database Error: " & ex.Message, "", Me, Microsoft.Samples.TaskDialogIcon.Information)
         End Try
 
         'hash input
@@ -144,7 +144,7 @@ Public Class frmMain
                 lstEmployee.Items.Add(lvCheck)
             Next
         Catch ex As Exception
-            cmnFunc.simpleMsg("Database Error: " & ex.Message, , Me, Microsoft.Samples.TaskDialogIcon.Information)
+            cmnFunc.simpleMsg("Database Error: " & ex.Message, "", Me, Microsoft.Samples.TaskDialogIcon.Information)
         End Try
 
     End Sub
