@@ -23,8 +23,8 @@ Public Class Answers
         Public Act As Action(Of Form)
     End Class
 
-    Public Shared Function OnForm(Of T As Form)(act As Action(Of T)) As Reply
-        Return New Reply With {.Match = Function(f) TypeOf f Is T, .Act = Sub(f) act(DirectCast(f, T))}
+    Public Shared Function OnForm(Of T As Form)(act As Action(Of T), Optional title As String = Nothing) As Reply
+        Return New Reply With {.Match = Function(f) TypeOf f Is T AndAlso (title Is Nothing OrElse f.Text = title), .Act = Sub(f) act(DirectCast(f, T))}
     End Function
 
     Sub New(ParamArray steps As Object())
@@ -100,7 +100,7 @@ Public Class Answers
         Loop
     End Sub
 
-    Private Shared Function All(parent As Control) As IEnumerable(Of Control)
+    Public Shared Function All(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
     End Function
 
