@@ -10,7 +10,8 @@ Imports System.Threading
 ''' test waits for a person. A text step "input>Button" or "Button" waits for an open modal form
 ''' with that button, types the input into its focused text box, clicks the button and records the
 ''' form's label texts in Seen. An OnForm(Of T) reply runs its action on the top modal form once it is a T.
-''' A modal form left open when no step is left is closed and recorded as unexpected.
+''' A modal form left open when no step is left, or that no step takes for 10 seconds, is closed
+''' and recorded as unexpected.
 ''' </summary>
 Public Class Answers
     Public ReadOnly Seen As New List(Of String)
@@ -61,27 +62,33 @@ Public Class Answers
                 Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.IsDisposed)
                 If top Is Nothing Then idleSince = DateTime.Now : Continue Do
                 SyncLock pending
-                    If pending.Count = 0 Then
-                        If DateTime.Now - idleSince > TimeSpan.FromSeconds(3) Then
-                            Seen.Add("unexpected: " & top.Invoke(Function() Texts(top)))
-                            top.BeginInvoke(New Action(AddressOf top.Close))
-                            idleSince = DateTime.Now
-                        End If
+                    If DateTime.Now - idleSince > TimeSpan.FromSeconds(If(pending.Count = 0, 3, 10)) Then
+                        Seen.Add("unexpected: " & top.Invoke(Function() Texts(top)))
+                        top.BeginInvoke(New Action(AddressOf top.Close))
+                        idleSince = DateTime.Now
                         Continue Do
                     End If
-                    idleSince = DateTime.Now
+                    If pending.Count = 0 Then Continue Do
                     Dim nextStep As Object = pending.Peek()
                     If TypeOf nextStep Is Reply Then
                         Dim s As Reply = nextStep
                         If Not s.Match(top) Then Continue Do
                         pending.Dequeue()
-                        top.BeginInvoke(New Action(Sub() s.Act(top)))
+                        idleSince = DateTime.Now
+                        top.BeginInvoke(New Action(Sub()
+                                                       Try
+                                                           s.Act(top)
+                                                       Catch ex As Exception
+                                                           Seen.Add("error: " & ex.Message)
+                                                       End Try
+                                                   End Sub))
                     Else
                         Dim parts As String() = CStr(nextStep).Split(">"c)
                         Dim button As Button = top.Invoke(Function() All(top).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = parts.Last))
                         If button Is Nothing Then Continue Do
                         Seen.Add(top.Invoke(Function() Texts(top)))
                         pending.Dequeue()
+                        idleSince = DateTime.Now
                         top.BeginInvoke(New Action(Sub()
                                                        If parts.Length > 1 Then All(top).OfType(Of TextBox).First(Function(t) t.Visible).Text = parts(0)
                                                        button.PerformClick()

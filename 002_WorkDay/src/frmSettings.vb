@@ -62,7 +62,7 @@ Public Class frmSettings
 
         'Check if user clicked cancel
         If password = "%operationCanceled%%" Then
-            Close()
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Return
         End If
 
@@ -75,7 +75,7 @@ Public Class frmSettings
             updateList() 'If password is correct, the list is updated
         Else
             simpleMsg("Wrong password!", "", Me, TaskDialogIcon.Information) 'If password is wrong it will close the form
-            Close()
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Return
         End If
 
