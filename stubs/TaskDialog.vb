@@ -56,7 +56,6 @@ Namespace Microsoft.Samples
                 frm.MinimizeBox = False
                 frm.ShowInTaskbar = False
                 frm.StartPosition = FormStartPosition.CenterParent
-                frm.ClientSize = New Size(420, 150)
 
                 Dim icon As Icon = CustomMainIcon
                 If icon Is Nothing Then

@@ -206,9 +206,9 @@ Public Class OneRequestServer
             Do Until head.ToString().EndsWith(vbCrLf & vbCrLf)
                 head.Append(ChrW(stream.ReadByte()))
             Loop
-            RequestLine = head.ToString().Split({vbCrLf}, StringSplitOptions.None)(0)
-            Dim length As Integer = CInt(head.ToString().Split({vbCrLf}, StringSplitOptions.None).
-                First(Function(l) l.StartsWith("Content-Length:", StringComparison.OrdinalIgnoreCase)).Substring(15))
+            Dim lines As String() = head.ToString().Split({vbCrLf}, StringSplitOptions.None)
+            RequestLine = lines(0)
+            Dim length As Integer = CInt(lines.First(Function(l) l.StartsWith("Content-Length:", StringComparison.OrdinalIgnoreCase)).Substring(15))
             Dim data(length - 1) As Byte
             Dim read As Integer = 0
             Do While read < length

@@ -11,8 +11,7 @@ Public Class MainWindowTests
             Assert.Equal("2", WorkDay.cmnFunc.getDbVersion())
             Main.Close()
 
-            Dim db As New WorkDay.sqlHelper(WorkDay.cmnFunc.getDB())
-            db.Insert("Employees", New Dictionary(Of String, String) From {{"fullname", "Ann"}, {"password", ""}})
+            AddEmployee(New WorkDay.sqlHelper(WorkDay.cmnFunc.getDB()), "Ann")
             Dim again As New Answers()
             Main.Show()
             again.Wait()
