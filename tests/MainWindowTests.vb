@@ -116,10 +116,11 @@ Public Class MainWindowTests
                          Dim wordpad = FakeProgram("wordpad.exe")
                          Main.Show()
                          Main.MenuQuickStart.PerformClick()
-                         ' Mono can't open the document itself, so it goes to wordpad.exe, which loses the backslash.
-                         Assert.EndsWith("How to use WorkDay.rtf", Recorded(wordpad))
-                         Dim guide = File.ReadAllText(Path.Combine(WorkDay.My.MyProject.Application.Info.DirectoryPath, "How to use WorkDay.rtf"))
-                         Assert.StartsWith("{\rtf1", guide)
+                         ' Mono can't open the document itself, so it goes to wordpad.exe as one argument,
+                         ' whose backslash the stand-in reads as a folder separator.
+                         Dim guide = Recorded(wordpad).Replace("\", "/")
+                         Assert.Equal(Path.Combine(WorkDay.My.MyProject.Application.Info.DirectoryPath, "How to use WorkDay.rtf"), guide)
+                         Assert.StartsWith("{\rtf1", File.ReadAllText(guide))
                          Main.Close()
                      End Sub)
     End Sub

@@ -167,6 +167,7 @@ Public Class TimeWindowEditTests
 
                          db.ExecuteNonQuery("DELETE FROM TimeTracking")
                          Entry(db, id)
+                         db.ExecuteNonQuery("INSERT INTO TimeTracking (emp_id, clock_in, clock_out, break, desc, projects) VALUES (" & id & ", '2026-03-03 08:00:00', '2026-03-03 09:00:00', 0, 'Day two. Tested', '')")
                          frm.initiateUser(id)
                          Dim printed As String = Path.Combine(Path.GetTempPath(), "temp_timesheet.html")
                          File.Delete(printed)
@@ -186,6 +187,7 @@ Public Class TimeWindowEditTests
                          Dim sheet As String = File.ReadAllText(saved)
                          Assert.Contains("<h3>SSN: 123</h3>", sheet)
                          Assert.Contains("<td>Filed in: Roof. <br />Fixed it</td>", sheet)
+                         Assert.Contains("<td>Day two. Tested</td>", sheet)
                          Assert.Contains("<td> 7</td>", sheet)
                          frm.Close()
                      End Sub)

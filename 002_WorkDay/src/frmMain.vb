@@ -125,7 +125,7 @@ Public Class frmMain
         Try
             Process.Start(procStartSr) 'let the OS decide
         Catch ex As Exception
-            Process.Start("wordpad.exe", procStartSr.FileName) 'open explicitly in wordpad when no default app is set for the file
+            Process.Start("wordpad.exe", """" & procStartSr.FileName & """") 'open explicitly in wordpad when no default app is set for the file
         End Try
 
     End Sub

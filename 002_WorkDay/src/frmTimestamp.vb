@@ -491,8 +491,8 @@ Public Class frmTimestamp
             el.clock_out = lstTimeTracking.Items(i).SubItems(1).Text
             el.hours = lstTimeTracking.Items(i).SubItems(2).Text
             el.break_f = lstTimeTracking.Items(i).SubItems(3).Text
-            If showDescription And showProjects Then
-                ' When both parts are shown, the text is split after the first ". ". Example:
+            If showDescription And showProjects AndAlso lstTimeTracking.Items(i).SubItems(4).Text.StartsWith("Filed in: ") Then
+                ' When both parts are shown and the entry has projects, the text is split after the first ". ". Example:
                 ' "Filed in: A, B. Fixed bug" becomes "Filed in: A, B. <br />Fixed bug".
                 Dim nextLine As Integer = lstTimeTracking.Items(i).SubItems(4).Text.IndexOf(". ")
                 projectName = Strings.Left(lstTimeTracking.Items(i).SubItems(4).Text, nextLine + 2)
