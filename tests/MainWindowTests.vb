@@ -24,6 +24,7 @@ Public Class MainWindowTests
 
     Private Const Update As String = "<wdUpdate><description>Bug fixes.</description><name>WorkDay</name><version>9.9.9</version><downUrl>http://updates.example/WorkDay.zip</downUrl></wdUpdate>"
     Private Const NoUpdate As String = "<wdUpdate><description>noUpd</description></wdUpdate>"
+    Private Const ServerError As String = "<html><body><h1>Internal Server Error</h1><br></body></html>"
 
     ''' <summary>Points the update check at a one-request server that answers with the given body.</summary>
     Private Shared Function UpdateService(answer As String) As OneRequestServer
@@ -131,15 +132,17 @@ Public Class MainWindowTests
                          NewDatabase()
                          Dim browser = FakeProgram("iexplore.exe")
                          Main.Show()
-                         Dim answers As New Answers("OK", "Download...", "OK")
+                         Dim answers As New Answers("OK", "Download...", "OK", "OK")
                          UpdateService(NoUpdate)
                          Main.MenuUpdate.PerformClick()
                          UpdateService(Update)
                          Main.MenuUpdate.PerformClick()
                          Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 1)
                          Main.MenuUpdate.PerformClick()
+                         UpdateService(ServerError)
+                         Main.MenuUpdate.PerformClick()
                          answers.Wait()
-                         Assert.Equal({"No updates found.", "Update available for WorkDay", "Error connecting to the update service."}, answers.Seen.Select(Function(m) m.Split("|"c)(0).Trim()))
+                         Assert.Equal({"No updates found.", "Update available for WorkDay", "Error connecting to the update service.", "Error connecting to the update service."}, answers.Seen.Select(Function(m) m.Split("|"c)(0).Trim()))
                          Assert.Contains("The new version: 9.9.9", answers.Seen(1))
                          Assert.Equal("http://updates.example/WorkDay.zip", Recorded(browser))
                          Main.Close()

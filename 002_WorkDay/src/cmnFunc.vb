@@ -100,7 +100,7 @@ Module cmnFunc
 
         End If
 
-        If bool Then
+        If bool AndAlso lError = "" Then
             simpleMsg("Database updated to newest version.", "", frmMain)
         Else
             If Not lError = "" Then

@@ -157,35 +157,38 @@ Public Class frmMain
 
         Dim restPara As New Dictionary(Of String, String)
         Dim resUpdInfoStr As String = ""
+        Dim resUpdInfoXml As New Xml.XmlDocument
+        Dim resUpdInfoXmlRoot As Xml.XmlNode = Nothing
+        Dim updDesc As String = ""
 
         restPara.Add("opSys", "win")
         restPara.Add("verStr", Strings.Left(My.Application.Info.Version.ToString, 5))
 
         Try
             resUpdInfoStr = restConnector.execCall("checkForUpdate", restPara)
+            resUpdInfoXml.LoadXml(resUpdInfoStr)
+            resUpdInfoXmlRoot = resUpdInfoXml.SelectSingleNode("//wdUpdate")
+            updDesc = resUpdInfoXmlRoot.SelectSingleNode("description").InnerText
         Catch
-            ' Connection errors are reported only for the manual check from the menu; the
-            ' automatic check at startup ends quietly.
+            ' Connection errors, and replies without a wdUpdate description such as a server's error
+            ' page, are reported only for the manual check from the menu; the automatic check at
+            ' startup ends quietly.
             If silent = False Then
                 cmnFunc.simpleMsg("Error connecting to the update service.", "An error occurred when WorkDay tried to connect to the internet. Please try again later.", Me, Microsoft.Samples.TaskDialogIcon.Error)
             End If
             Exit Sub
         End Try
 
-        Dim resUpdInfoXml As New Xml.XmlDocument
-        resUpdInfoXml.LoadXml(resUpdInfoStr)
-        Dim resUpdInfoXmlRoot As Xml.XmlNode = resUpdInfoXml.SelectSingleNode("//wdUpdate")
         Dim updName As String = ""
         Dim updVer As String = ""
-        Dim updDesc As String = resUpdInfoXmlRoot.SelectSingleNode("description").InnerText
         Dim updDownUrl As String = ""
 
         'check if update is available
         If Not updDesc = "noUpd" Then
 
-            updName = resUpdInfoXmlRoot.SelectSingleNode("name").InnerText
-            updVer = resUpdInfoXmlRoot.SelectSingleNode("version").InnerText
-            updDownUrl = resUpdInfoXmlRoot.SelectSingleNode("downUrl").InnerText
+            updName = resUpdInfoXmlRoot.SelectSingleNode("name")?.InnerText
+            updVer = resUpdInfoXmlRoot.SelectSingleNode("version")?.InnerText
+            updDownUrl = resUpdInfoXmlRoot.SelectSingleNode("downUrl")?.InnerText
 
             'create buttons
             Dim downloadBtn As New Microsoft.Samples.TaskDialogButton(92, "&Download...")
@@ -209,7 +212,7 @@ Public Class frmMain
 
             ' Show returns the id of the clicked custom button, so this 92 has to match the id
             ' given to downloadBtn; any other result, including Cancel, does nothing.
-            If simpleDialog.Show(Me) = 92 Then
+            If Invoke(Function() simpleDialog.Show(Me)) = 92 Then
                 Dim updDownUri As Uri = Nothing
                 ' Only an absolute http or https address from the service response is opened; any
                 ' other value is dropped without a message.

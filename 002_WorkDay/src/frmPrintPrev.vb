@@ -35,7 +35,7 @@ Public Class frmPrintPrev
     End Sub
 
     Private Sub btnPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageSetup.Click
-        wbPrintpage.ShowPrintDialog()
+        wbPrintpage.ShowPageSetupDialog()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
