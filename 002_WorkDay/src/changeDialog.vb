@@ -58,7 +58,7 @@ Public Class changeDialog
         Dim tempOut() As String
         Dim myIn As New DateTime
         Dim myOut As New DateTime
-        Dim Resultprojects As String = ""
+        Dim resultProjects As String = ""
         ' Text without a colon makes index 1 fail inside the Try below, which shows the format
         ' message instead.
         tempIn = Split(cboIn.Text, ":")
@@ -83,7 +83,7 @@ Public Class changeDialog
             If chlProjects.GetItemChecked(i) Then
                 ' Tag holds the project id; each checked id ends with ";", e.g. ids 3 and 7 give
                 ' "3;7;", and none checked gives "".
-                Resultprojects = Resultprojects + chlProjects.Items(i).Tag + ";"
+                resultProjects = resultProjects + chlProjects.Items(i).Tag + ";"
 
             End If
 
@@ -95,7 +95,7 @@ Public Class changeDialog
         myClock.sqlDateIn = myIn.Year.ToString("0000") + "-" + myIn.Month.ToString("00") + "-" + myIn.Day.ToString("00") + " " + myIn.Hour.ToString("00") + ":" + myIn.Minute.ToString("00") + ":" + myIn.Second.ToString("00")
         myClock.sqlDateOut = myOut.Year.ToString("0000") + "-" + myOut.Month.ToString("00") + "-" + myOut.Day.ToString("00") + " " + myOut.Hour.ToString("00") + ":" + myOut.Minute.ToString("00") + ":" + myOut.Second.ToString("00")
         myClock.pause = CInt(Val(cboBreak.Text))
-        myClock.projects = Resultprojects
+        myClock.projects = resultProjects
         currentClock = myClock
         Me.Close()
     End Sub

@@ -80,7 +80,7 @@ Module cmnFunc
     End Sub
 
     Sub updateDB()
-        Dim bool As Boolean = False
+        Dim updated As Boolean = False
         Dim lError As String = ""
 
         If getDbVersion() = "" Then
@@ -93,14 +93,14 @@ Module cmnFunc
         If getDbVersion() = "1" Then
             Try
                 updRev2()
-                bool = True
+                updated = True
             Catch ex As Exception
                 lError &= "  .  " & ex.Message
             End Try
 
         End If
 
-        If bool AndAlso lError = "" Then
+        If updated AndAlso lError = "" Then
             simpleMsg("Database updated to newest version.", "", frmMain)
         Else
             If Not lError = "" Then

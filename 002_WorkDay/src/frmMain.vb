@@ -15,7 +15,7 @@ Public Class frmMain
 
         cmnFunc.updateDB()
 
-        ' Sizes the single name column to the list, e.g. 333 - 25 = 308.
+        ' Sizes the single name column to the list, less 25 pixels.
         ch1.Width = lstEmployee.Width - 25
 
         updateList()
@@ -73,7 +73,7 @@ Public Class frmMain
 
         If dbHash = inputHash Then
             Dim frmTime As New frmTimestamp
-            frmTime.initiateUser(Val(employeeID))
+            frmTime.initiateUser(employeeID)
             frmTime.Show()
         Else
             Dim simpleDialog As New Microsoft.Samples.TaskDialog
@@ -86,7 +86,7 @@ Public Class frmMain
                 .WindowTitle = My.Application.Info.AssemblyName
             End With
 
-            Dim dResult = simpleDialog.Show(Me)
+            simpleDialog.Show(Me)
         End If
 
         ' The password box is cleared after every attempt, whether it succeeded or not.
@@ -139,9 +139,9 @@ Public Class frmMain
             ' Each item shows fullname and carries the row id in Tag for btnLogin_Click.
             rst = workdayDB.GetDataTable("SELECT fullname, id FROM 'Employees' ORDER BY fullname")
             For Each dRow As DataRow In rst.Rows
-                Dim lvCheck As New ListViewItem(dRow.Item("fullname").ToString)
-                lvCheck.Tag = dRow.Item("id")
-                lstEmployee.Items.Add(lvCheck)
+                Dim lvi As New ListViewItem(dRow.Item("fullname").ToString)
+                lvi.Tag = dRow.Item("id")
+                lstEmployee.Items.Add(lvi)
             Next
         Catch ex As Exception
             cmnFunc.simpleMsg("Database Error: " & ex.Message, "", Me, Microsoft.Samples.TaskDialogIcon.Information)

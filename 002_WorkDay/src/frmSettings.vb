@@ -231,7 +231,7 @@ Public Class frmSettings
                 End Try
 
             Case "Update" ' Will change existing user rows in employee database.
-                Dim updCommand As String = "UPDATE 'Employees' SET fullname='" & sqlEscape(userData("fullname").ToString) & "', ssn='" & sqlEscape(userData("ssn").ToString) & "' WHERE id='" & Str(editID) & "'"
+                Dim updCommand As String = "UPDATE 'Employees' SET fullname='" & sqlEscape(userData("fullname")) & "', ssn='" & sqlEscape(userData("ssn")) & "' WHERE id='" & Str(editID) & "'"
                 Try
                     workdayDB.ExecuteNonQuery(updCommand)
                     updateList()
@@ -442,7 +442,7 @@ Public Class frmSettings
                 End Try
 
             Case "Update" ' Will change existing project rows in the project database.
-                Dim updCommand As String = "UPDATE 'Projects' SET name='" & sqlEscape(projectData("name").ToString) & "', desc='" & sqlEscape(projectData("desc").ToString) & "' WHERE id='" & editProjId.ToString & "'"
+                Dim updCommand As String = "UPDATE 'Projects' SET name='" & sqlEscape(projectData("name")) & "', desc='" & sqlEscape(projectData("desc")) & "' WHERE id='" & editProjId.ToString & "'"
                 Try
                     workdayDB.ExecuteNonQuery(updCommand)
                     loadProjects()
@@ -597,7 +597,7 @@ Public Class frmSettings
             lvi.SubItems.Add(row("desc").ToString)
             ' The id is kept in the Tag because only the name and description are shown in the
             ' list.
-            lvi.Tag = row("id".ToString)
+            lvi.Tag = row("id")
             lstProjects.Items.Add(lvi)
         Next row
     End Sub

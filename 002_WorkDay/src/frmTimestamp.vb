@@ -58,22 +58,18 @@ Public Class frmTimestamp
             Exit Sub
         Else
             Dim dialog As New TaskDialog()
-            Dim result As Integer
 
-            ' The ID decides the action, not the variable name: the button labelled Print carries
-            ' r_print, and the one labelled Save carries r_save.
-            Dim saveBtn As New TaskDialogButton(r_print, "&Print...")
-            Dim printBtn As New TaskDialogButton(r_save, "&Save...")
+            Dim printBtn As New TaskDialogButton(r_print, "&Print...")
+            Dim saveBtn As New TaskDialogButton(r_save, "&Save...")
 
-            dialog.Buttons = {saveBtn, printBtn}
+            dialog.Buttons = {printBtn, saveBtn}
             dialog.CommonButtons = TaskDialogCommonButtons.Close
             dialog.CustomMainIcon = Me.Icon
             dialog.MainInstruction = "Do you want to print or save the time sheet?"
             dialog.Content = "It is recommended that you do both. Always save or print a local copy for yourself."
             dialog.MainIcon = TaskDialogIcon.Information
             dialog.WindowTitle = My.Application.Info.AssemblyName
-            result = dialog.Show(Me)
-            Select Case result
+            Select Case dialog.Show(Me)
                 Case r_print
                     printTimesheet()
                 Case r_save
@@ -238,12 +234,12 @@ Public Class frmTimestamp
         toolClockOut.Enabled = False
 
         Dim totalHours As Double
-        Dim tempHours As Double
+        Dim workedSteps As Double
         Dim totalBreak As Double
         Dim fullname As String = ""
         Dim datatable As DataTable
         Dim commentList As String = ""
-        Dim hoursPerDay As Integer
+        Dim stepsPerHour As Integer
 
         userID = user ' Sets the global var userID to the actual user.
 
@@ -257,7 +253,7 @@ Public Class frmTimestamp
             ' The 'rounding' setting is the number of steps per hour used below: hours are
             ' multiplied by it, rounded, then divided by it. It must be positive, because it is a
             ' divisor.
-            hoursPerDay = Val(workdayDB.ExecuteScalar("SELECT value FROM 'Settings' WHERE setting = 'rounding'"))
+            stepsPerHour = Val(workdayDB.ExecuteScalar("SELECT value FROM 'Settings' WHERE setting = 'rounding'"))
         Catch ex As Exception
             cmnFunc.simpleMsg("Database Error: " & ex.Message, "", Me, TaskDialogIcon.Information)
         End Try
@@ -276,10 +272,10 @@ Public Class frmTimestamp
                 Dim result As TimeSpan
                 Dim workdayHours As Double = 0
                 Dim breakTime As String
-                Dim breakTimeHours As Integer = 0
+                Dim breakSteps As Integer = 0
                 ' Projects are stored as project ids separated by ';'. Empty parts are skipped
                 ' below.
-                Dim splitLabel() As String = Split(row("projects").ToString(), ";")
+                Dim projectIds() As String = Split(row("projects").ToString(), ";")
 
                 ' Stored times use the yyyy-MM-dd HH:mm:ss form written by getFullTime(True).
                 clock_in_date = DateTime.Parse(row("clock_in").ToString()) 'Sets the new datetime from the users first clockin time.
@@ -287,26 +283,26 @@ Public Class frmTimestamp
                 If (row("clock_out").ToString() <> "") Then 'If the user is clocked out.
                     clock_out_date = DateTime.Parse(row("clock_out").ToString()) 'Sets the new datetime from the users first clockout time.
                     result = clock_out_date - clock_in_date 'Get the user worked time
-                    tempHours = ((result.TotalSeconds) / 60) / 60 * hoursPerDay
+                    workedSteps = ((result.TotalSeconds) / 60) / 60 * stepsPerHour
 
                     If breakTime <> "" Then
                         ' Break minutes are converted to whole rounding steps. Example: 30 minutes
                         ' at rounding 4 gives 0.5 * 4 = 2 steps.
-                        breakTimeHours = CInt(Math.Round(Val(breakTime) / 60 * hoursPerDay))
+                        breakSteps = CInt(Math.Round(Val(breakTime) / 60 * stepsPerHour))
                     End If
 
                     ' Worked time is rounded to whole steps after the break is removed, then
                     ' turned back into hours. Example: rounding 4, 08:00 to 16:10 gives 32.67
                     ' steps; minus a 2-step break that is 30.67, rounded to 31, divided by 4 gives
                     ' 7.75. Open entries keep 0.
-                    workdayHours = (Math.Round(tempHours - breakTimeHours) / hoursPerDay)
+                    workdayHours = (Math.Round(workedSteps - breakSteps) / stepsPerHour)
                     clock_out = clock_out_date.Date & " - " & clock_out_date.ToString("HH:mm")
                 End If
 
                 If showProjects = True Then
-                    For Each lbl As String In splitLabel
-                        If lbl <> "" Then
-                            commentList += getProjectNameById(Val(lbl)) & ", "
+                    For Each projectId As String In projectIds
+                        If projectId <> "" Then
+                            commentList += getProjectNameById(Val(projectId)) & ", "
                         End If
                     Next
 
@@ -329,8 +325,8 @@ Public Class frmTimestamp
                 item.SubItems.Add(row("break").ToString())
                 item.SubItems.Add(commentList)
                 totalHours = totalHours + workdayHours ' Adds the new total time
-                ' Open entries add nothing, because breakTimeHours stays 0 for them.
-                totalBreak += (breakTimeHours / hoursPerDay)
+                ' Open entries add nothing, because breakSteps stays 0 for them.
+                totalBreak += (breakSteps / stepsPerHour)
                 lstTimeTracking.Items.Add(item) ' Add the item to the listview.
                 ' commentList is declared outside the loop, so it is cleared for the next row.
                 commentList = ""
